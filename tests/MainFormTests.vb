@@ -105,7 +105,7 @@ Public Class MainFormTests
 
     <Test>
     Public Sub ErrorLog_NonNumericHeading_WritesDatedEntryAndAsks()
-        Dim form As Main_Frm = Receiving()
+        Receiving()
         File.Delete(ErrorLog)
         Harness.Send("Dire_abc")
         Assert.IsTrue(Harness.WaitFor(Function() Harness.Dialogs.Contains("MFS2020_Bing_Maps_Window - Error -")))
