@@ -59,6 +59,8 @@ Public Class Main_Frm
     '###### SERVER
     Private Sub ServerSTART()
         ThreadReceive = New Thread(AddressOf ServerLoad)
+        ' A background thread, so closing the window ends the program while Receive still waits.
+        ThreadReceive.IsBackground = True
         ThreadReceive.Start()
     End Sub
     '###### SERVER loop
@@ -80,7 +82,11 @@ Public Class Main_Frm
                 Invoke(New CmdSend(AddressOf RemoteCommand), DATAIN)
             Loop Until DATAIN = "exit"
             End
+        Catch ex As SocketException
+            ' The port cannot be bound or the socket fails: the user is told, as for other errors.
+            AlertERROR("ServerLoad", ex.Message + "--" + ex.GetType.ToString)
         Catch ex As Exception
+            ' Stays silent, as when the thread is aborted because the program ends.
         End Try
     End Sub
 
@@ -340,18 +346,20 @@ Public Class Main_Frm
         End If
         Try
             My.Computer.Network.DownloadFile(AdressFihUpdt, FolderTemp + "\" + NameFihUpdtSave)
-            Dim Reader As StreamReader = New StreamReader(FolderTemp + "\" + NameFihUpdtSave, System.Text.Encoding.Default)
-            ' The file content is converted to Integer. Any value other than 0 triggers the update
-            ' prompt.
-            VerifUpdateWeb = Reader.ReadToEnd
-            Reader.Close()
+            Using Reader As StreamReader = New StreamReader(FolderTemp + "\" + NameFihUpdtSave, System.Text.Encoding.Default)
+                ' The file content is converted to Integer. Any value other than 0 triggers the update
+                ' prompt.
+                VerifUpdateWeb = Reader.ReadToEnd
+            End Using
             If VerifUpdateWeb <> VersionUpdt Then
                 AnnonceUpdate()
             End If
         Catch ex As System.Net.WebException
-            ' Only a WebException is handled. It leaves an empty file behind and informs the user.
-            File.Create(FolderTemp + "\" + NameFihUpdtSave)
+            ' No connection (a WebException) leaves an empty file behind and informs the user.
+            File.Create(FolderTemp + "\" + NameFihUpdtSave).Close()
             MessageBox.Show(messageUPDTerror, messageVerifUpdt, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Catch ex As Exception
+            AlertERROR("UpdateVerif", ex.Message + "--" + ex.GetType.ToString)
         End Try
     End Sub
     '###### Annonce Update available

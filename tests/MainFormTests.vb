@@ -1,7 +1,5 @@
 ' The jobs of ../shared/JOBS.md inside the test run: Main_Frm shown as the program shows it, its
 ' controls clicked or checked, datagrams sent to UDP port 501, its labels, timer and files read back.
-Imports System.Reflection
-
 <TestFixture>
 Public Class MainFormTests
     ' Only one form can listen on port 501: the tests that send datagrams share this one. Its timer
@@ -50,10 +48,8 @@ Public Class MainFormTests
     End Sub
 
     <OneTimeTearDown>
-    Public Sub StopListening()
+    Public Sub CloseListener()
         If Listener IsNot Nothing Then
-            ' Closing its socket ends the receive thread, which would keep the test run alive.
-            GetType(Main_Frm).GetField("UDPClient", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Listener).Close()
             Listener.Dispose()
             Application.DoEvents()
         End If

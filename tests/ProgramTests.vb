@@ -1,6 +1,9 @@
 ' The jobs that end the program, on the built program as its own process under the same display:
 ' xdotool finds its window and clicks its Start button.
-<TestFixture>
+Imports System.Runtime.InteropServices
+
+' Runs before MainFormTests, whose listening form holds port 501 until the test run ends.
+<TestFixture, Order(1)>
 Public Class ProgramTests
     Private ReadOnly KmlFile As String = Harness.Built("kml.kml")
     Private Program As Process
@@ -16,6 +19,44 @@ Public Class ProgramTests
     Private Shared Function ClickStart() As String
         Return Xdotool("search --sync --onlyvisible --name ""^MFS2020 Maps$"" mousemove --window %1 58 209 click 1 getwindowname %1")
     End Function
+
+    ' The X11 ClientMessage by which a window manager asks a window to close (WM_DELETE_WINDOW),
+    ' padded to the size of an XEvent.
+    <StructLayout(LayoutKind.Sequential, Size:=192)>
+    Private Structure ClientMessage
+        Public Type As Integer
+        Public Serial As IntPtr
+        Public SendEvent As Integer
+        Public Display As IntPtr
+        Public Window As IntPtr
+        Public MessageType As IntPtr
+        Public Format As Integer
+        Public Protocol As IntPtr
+    End Structure
+
+    <DllImport("libX11.so.6")>
+    Private Shared Function XOpenDisplay(name As String) As IntPtr
+    End Function
+    <DllImport("libX11.so.6")>
+    Private Shared Function XInternAtom(display As IntPtr, name As String, onlyIfExists As Boolean) As IntPtr
+    End Function
+    <DllImport("libX11.so.6")>
+    Private Shared Function XSendEvent(display As IntPtr, window As IntPtr, propagate As Boolean, mask As IntPtr, ByRef message As ClientMessage) As Integer
+    End Function
+    <DllImport("libX11.so.6")>
+    Private Shared Function XCloseDisplay(display As IntPtr) As Integer
+    End Function
+
+    ' Closes the program's window as a user does with the window's close button.
+    Private Shared Sub CloseWindow()
+        Dim display As IntPtr = XOpenDisplay(Nothing)
+        Dim message As New ClientMessage With {.Type = 33, .Format = 32,
+            .Window = New IntPtr(Long.Parse(Xdotool("search --onlyvisible --name ""^MFS2020 Maps$"""))),
+            .MessageType = XInternAtom(display, "WM_PROTOCOLS", False),
+            .Protocol = XInternAtom(display, "WM_DELETE_WINDOW", False)}
+        XSendEvent(display, message.Window, False, IntPtr.Zero, message)
+        XCloseDisplay(display)
+    End Sub
 
     ' Starts the program, clicks Start once its window is there, and lets it bind port 501.
     Private Sub Start()
@@ -38,11 +79,15 @@ Public Class ProgramTests
     End Sub
 
     <Test>
-    Public Sub StopAndClose_DeletesKmlAndEnds()
+    Public Sub StopAndClose_DeletesKmlAndEnds_AsClosingTheWindowEnds()
         File.WriteAllText(KmlFile, "")
         Start()
         ClickStart()
         Assert.IsTrue(Program.WaitForExit(10000))
         Assert.IsFalse(File.Exists(KmlFile))
+        ' While no datagram comes, the receive thread waits in Receive: the program ends all the same.
+        Start()
+        CloseWindow()
+        Assert.IsTrue(Program.WaitForExit(10000))
     End Sub
 End Class
