@@ -7,6 +7,8 @@ Imports System.Runtime.InteropServices
 Public Class ProgramTests
     Private ReadOnly KmlFile As String = Harness.Built("kml.kml")
     Private Program As Process
+    ' xdotool's search for the program's main window, by its title.
+    Private Const FindWindow As String = "search --sync --onlyvisible --name ""^MFS2020 Maps$"""
 
     Private Shared Function Xdotool(arguments As String) As String
         Dim run As Process = Process.Start(New ProcessStartInfo("timeout", "30 xdotool " + arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
@@ -17,7 +19,7 @@ Public Class ProgramTests
 
     ' Finds the program's main window and clicks its Start button; gives the window's title.
     Private Shared Function ClickStart() As String
-        Return Xdotool("search --sync --onlyvisible --name ""^MFS2020 Maps$"" mousemove --window %1 58 209 click 1 getwindowname %1")
+        Return Xdotool(FindWindow + " mousemove --window %1 58 209 click 1 getwindowname %1")
     End Function
 
     ' The X11 ClientMessage by which a window manager asks a window to close (WM_DELETE_WINDOW),
@@ -51,7 +53,7 @@ Public Class ProgramTests
     Private Shared Sub CloseWindow()
         Dim display As IntPtr = XOpenDisplay(Nothing)
         Dim message As New ClientMessage With {.Type = 33, .Format = 32,
-            .Window = New IntPtr(Long.Parse(Xdotool("search --onlyvisible --name ""^MFS2020 Maps$"""))),
+            .Window = New IntPtr(Long.Parse(Xdotool(FindWindow))),
             .MessageType = XInternAtom(display, "WM_PROTOCOLS", False),
             .Protocol = XInternAtom(display, "WM_DELETE_WINDOW", False)}
         XSendEvent(display, message.Window, False, IntPtr.Zero, message)
