@@ -321,9 +321,8 @@ Public Class Main_Frm
     '###### Select Bing / earth
     Private Sub SelectBing_Chk_CheckedChanged(sender As Object, e As EventArgs) Handles SelectBing_Chk.CheckedChanged
         If SelectBing_Chk.Checked = True Then
-            ' Bing refreshes every 3000 ms and Earth every 7000 ms. The string is converted to
-            ' Integer.
-            TimO.Interval = "3000"
+            ' Bing refreshes every 3000 ms and Earth every 7000 ms.
+            TimO.Interval = 3000
             SelectEarth_Chk.Checked = False
         Else
             SelectEarth_Chk.Checked = True
@@ -332,7 +331,7 @@ Public Class Main_Frm
 
     Private Sub SelectEarth_Chk_CheckedChanged(sender As Object, e As EventArgs) Handles SelectEarth_Chk.CheckedChanged
         If SelectEarth_Chk.Checked = True Then
-            TimO.Interval = "7000"
+            TimO.Interval = 7000
             SelectBing_Chk.Checked = False
         Else
             SelectBing_Chk.Checked = True
