@@ -379,9 +379,7 @@ Public Class Main_Frm
         Dim MSgError As String = "Error! The program will continue.
 Open, error log file?
 [" + Application.StartupPath + "\errorFile.log]"
-        Dim ERRORsection As String
         Dim FormTitle As String = "MFS2020_Bing_Maps_Window - Error -"
-        ERRORsection = numERROR
         Dim writer As StreamWriter = File.AppendText(Application.StartupPath + "\errorFile.log")
         writer.Write("----------------------------------------------------------------------------------")
         writer.WriteLine()
@@ -400,6 +398,6 @@ Open, error log file?
             Case DialogResult.Yes
                 Process.Start(Application.StartupPath + "\errorFile.log")
         End Select
-        Return ERRORsection
+        Return numERROR
     End Function
 End Class
