@@ -1,4 +1,4 @@
-' The jobs of ../shared/JOBS.md inside the test run: Main_Frm shown as the program shows it, its
+' What the program does, inside the test run: Main_Frm shown as the program shows it, its
 ' controls clicked or checked, datagrams sent to UDP port 501, its labels, timer and files read back.
 <TestFixture>
 Public Class MainFormTests
